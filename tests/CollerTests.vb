@@ -54,12 +54,17 @@ Public Class CollerTests
         Return File.ReadAllText(Path.Combine(dossier, nom))
     End Function
 
-    Private Function Entete(ByVal nom As String, ByVal texte As String) As String
-        Return fin & nom & fin & fin & texte & fin & fenetre.Controls("TextBox2").Text & fin
+    ' What the chaining writes of one file: its name as a header, then its text and the separator.
+    Private Function Entete(ByVal nom As String) As String
+        Return fin & nom & fin & fin
+    End Function
+
+    Private Function Morceau(ByVal texte As String) As String
+        Return texte & fin & fenetre.Controls("TextBox2").Text & fin
     End Function
 
     <Fact>
-    Public Sub Start_TheBuiltProgramKeepsRunningWithItsWindow()
+    Public Sub Start_TheBuiltProgramKeepsRunningWithoutError()
         Dim lancement As New ProcessStartInfo("mono", """" & GetType(Colle_Txt.Coller).Assembly.Location & """") With
             {.UseShellExecute = False, .RedirectStandardError = True}
         Using programme = Process.Start(lancement)
@@ -89,7 +94,7 @@ Public Class CollerTests
         Cliquer("Parcourir", "OK")
         Element("B.TXT").Checked = False
         Cliquer("Button1", "OK")
-        Assert.Equal(Entete("a.txt", "alpha"), Lire("test1.txt"))
+        Assert.Equal(Entete("a.txt") & Morceau("alpha"), Lire("test1.txt"))
         Assert.Equal(0, Liste.Items.Count)
 
         Cliquer("Parcourir", "OK")
@@ -98,7 +103,7 @@ Public Class CollerTests
         CType(fenetre.Controls("CheckBox1"), CheckBox).Checked = False
         fenetre.Controls("TextBox1").Text = "test2"
         Cliquer("Button1", "OK")
-        Assert.Equal("alpha" & fin & fenetre.Controls("TextBox2").Text & fin, Lire("test2.txt"))
+        Assert.Equal(Morceau("alpha"), Lire("test2.txt"))
     End Sub
 
     <Fact>
@@ -117,7 +122,7 @@ Public Class CollerTests
         Cliquer("Button1", "No")
         Assert.Equal("ancien", Lire("test1.txt"))
         Cliquer("Button1", "Yes", "OK")
-        Assert.Equal("ancien" & Entete("a.txt", "alpha"), Lire("test1.txt"))
+        Assert.Equal("ancien" & Entete("a.txt") & Morceau("alpha"), Lire("test1.txt"))
     End Sub
 
     <Fact>
