@@ -23,7 +23,7 @@ Public Class Coller
         Cible += ".txt"
         Dim elmt As Integer
         For elmt = 0 To ListView1.Items.Count - 1
-            If ListView1.Items(elmt).Text = Cible Then
+            If UCase(ListView1.Items(elmt).Text) = UCase(Cible) Then
                 reponse = MsgBox("Le fichier : " & Cible & Chr(13) & "existe dans le répertoire cible." & Chr(13) & "Les fichiers txt y seront rajoutés", vbYesNo + MsgBoxStyle.Information)
                 If reponse = vbNo Then Exit Sub
             End If
@@ -31,26 +31,27 @@ Public Class Coller
         If Not File.Exists(répertoire + Cible) Then
             System.IO.File.WriteAllText(répertoire + Cible, "")
         End If
-        Dim ecrire_dans_fic_cible As StreamWriter = File.AppendText(répertoire + Cible)
-        For elmt = 0 To listview1.items.count - 1
-            ' The target is skipped so it is never read into itself while being appended to.
-            If Not listview1.items(elmt).text = Cible Then ' on ne colle pas le fichier cible avec les fichiers txt
-                Dim lire_txt As New StreamReader(répertoire + listview1.items(elmt).text)
-                If listview1.items(elmt).checked = True Then ' s'il y a une coche à coté du nom du fichier
-                    If CheckBox1.checked =True Then 'la checkbox autorise l'ajout du nom du fichier au debut de son contenu
-                        ecrire_dans_fic_cible.writeline("")
-                        ecrire_dans_fic_cible.writeline(listview1.items(elmt).text)
-                        ecrire_dans_fic_cible.writeline("")
-                    End If
-                    Dim texte As String = lire_txt.ReadToEnd() 'Puis on lit le contenu du fichier
-                    ecrire_dans_fic_cible.WriteLine(texte)  'on retranscrit le  contenu du fichier source dans le fichier cible
-                    ' The separator follows every appended file, including the last one.
-                    ecrire_dans_fic_cible.WriteLine(textbox2.text)
+        Using ecrire_dans_fic_cible As StreamWriter = File.AppendText(répertoire + Cible)
+            For elmt = 0 To listview1.items.count - 1
+                ' The target is skipped, whatever the case of its name, so it is never read into itself
+                ' while being appended to.
+                If Not UCase(listview1.items(elmt).text) = UCase(Cible) Then ' on ne colle pas le fichier cible avec les fichiers txt
+                    Using lire_txt As New StreamReader(répertoire + listview1.items(elmt).text)
+                        If listview1.items(elmt).checked = True Then ' s'il y a une coche à coté du nom du fichier
+                            If CheckBox1.checked =True Then 'la checkbox autorise l'ajout du nom du fichier au debut de son contenu
+                                ecrire_dans_fic_cible.writeline("")
+                                ecrire_dans_fic_cible.writeline(listview1.items(elmt).text)
+                                ecrire_dans_fic_cible.writeline("")
+                            End If
+                            Dim texte As String = lire_txt.ReadToEnd() 'Puis on lit le contenu du fichier
+                            ecrire_dans_fic_cible.WriteLine(texte)  'on retranscrit le  contenu du fichier source dans le fichier cible
+                            ' The separator follows every appended file, including the last one.
+                            ecrire_dans_fic_cible.WriteLine(textbox2.text)
+                        End If
+                    End Using
                 End If
-                lire_txt.Close()
-            End If
-        Next
-        ecrire_dans_fic_cible.Close()
+            Next
+        End Using
         ' The list is cleared after each run, so the folder must be chosen again before the next
         ' one.
         reinitialise()
@@ -74,7 +75,13 @@ Public Class Coller
         répertoire &= "\"
         Liste_Dossiers(répertoire)
         Label_chemin.Text = répertoire
+        Exit Sub
 ERR_BF:
+        ' Once a folder is chosen, an error means it could not be listed: say so and reset.
+        If Not res Is Nothing Then
+            MsgBox("Le répertoire ne peut pas être listé : " & Err.Description, MsgBoxStyle.Exclamation)
+            reinitialise()
+        End If
     End Sub
     Public Sub Liste_Dossiers(ByVal MyPath)
         Dim tmp_ab As String
