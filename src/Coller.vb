@@ -58,7 +58,7 @@ Public Class Coller
         msgbox("Ajout terminé")
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Parcourir.Click
+    Private Sub Parcourir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Parcourir.Click
 
         Dim res As Object
         Dim app As Object

@@ -1,5 +1,5 @@
 ' Stand-in for the Windows shell's Shell.Application, which Mono lacks: CreateObject("Shell.Application")
-' finds this class by its ProgId. It holds only what Coller.Button2_Click calls: BrowseForFolder shows
+' finds this class by its ProgId. It holds only what Coller.Parcourir_Click calls: BrowseForFolder shows
 ' Windows Forms' folder dialog and answers the chosen folder, or Nothing on Cancel.
 <System.Runtime.InteropServices.ProgId("Shell.Application")>
 Public Class ShellApplication
