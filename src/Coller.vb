@@ -84,28 +84,28 @@ ERR_BF:
         End If
     End Sub
     Public Sub Liste_Dossiers(ByVal MyPath)
-        Dim tmp_ab As String
+        Dim nom_fichier As String
         Dim it As System.Windows.Forms.ListViewItem
-        Dim xx As System.IO.FileInfo
+        Dim info_fichier As System.IO.FileInfo
         If MyPath Is Nothing Then Exit Sub
         ' With the Directory attribute, Dir also returns folders, so they are filtered out below.
-        tmp_ab = Dir(MyPath, Microsoft.VisualBasic.FileAttribute.Directory)
-        Do Until tmp_ab = ""
-            If tmp_ab <> "." And tmp_ab <> ".." Then
-                If (Microsoft.VisualBasic.GetAttr(MyPath & tmp_ab) And Microsoft.VisualBasic.FileAttribute.Directory) <> Microsoft.VisualBasic.FileAttribute.Directory Then
-                    If Len(tmp_ab) > 3 Then
+        nom_fichier = Dir(MyPath, Microsoft.VisualBasic.FileAttribute.Directory)
+        Do Until nom_fichier = ""
+            If nom_fichier <> "." And nom_fichier <> ".." Then
+                If (Microsoft.VisualBasic.GetAttr(MyPath & nom_fichier) And Microsoft.VisualBasic.FileAttribute.Directory) <> Microsoft.VisualBasic.FileAttribute.Directory Then
+                    If Len(nom_fichier) > 3 Then
                         ' The comparison is upper-cased, so ".txt" and ".TXT" both match.
-                        If UCase(Microsoft.VisualBasic.Right(tmp_ab, 4)) = ".TXT" Then
-                            xx = New System.IO.FileInfo(MyPath & tmp_ab)
+                        If UCase(Microsoft.VisualBasic.Right(nom_fichier, 4)) = ".TXT" Then
+                            info_fichier = New System.IO.FileInfo(MyPath & nom_fichier)
                             it = New System.Windows.Forms.ListViewItem
-                            it.Text = tmp_ab
-                            it.SubItems.Add(xx.Length)
+                            it.Text = nom_fichier
+                            it.SubItems.Add(info_fichier.Length)
                             ListView1.Items.Add(it)
                         End If
                     End If
                 End If
             End If
-            tmp_ab = Dir()
+            nom_fichier = Dir()
         Loop
         If ListView1.Items.Count > 0 Then
             Dim elmt As Integer
@@ -117,10 +117,10 @@ ERR_BF:
         ' For example, this gives "1 dossier txt" or "3 dossiers txt".
         Label_nbre_dossiers.Text = CInt(ListView1.Items.Count) & " dossier" & IIf(ListView1.Items.Count > 1, "s", "") & " txt"
     End Sub
-    Function texte_valide(ByVal a As String)
+    Function texte_valide(ByVal texte As String)
         ' Each InStr gives 0 when its character is absent, so the sum is 0 only when none is
         ' present. For example, "notes" passes and "a.b" fails.
-        texte_valide = InStr(a, "\") + InStr(a, "/") + InStr(a, ":") + InStr(a, "*") + InStr(a, "?") + InStr(a, "<") + InStr(a, ">") + InStr(a, "|") + InStr(a, ".") = 0
+        texte_valide = InStr(texte, "\") + InStr(texte, "/") + InStr(texte, ":") + InStr(texte, "*") + InStr(texte, "?") + InStr(texte, "<") + InStr(texte, ">") + InStr(texte, "|") + InStr(texte, ".") = 0
     End Function
     Sub reinitialise()
 
