@@ -115,7 +115,7 @@ ERR_BF:
             Next
         End If
         ' For example, this gives "1 dossier txt" or "3 dossiers txt".
-        Label_nbre_dossiers.Text = CInt(ListView1.Items.Count) & " dossier" & IIf(ListView1.Items.Count > 1, "s", "") & " txt"
+        Label_nbre_dossiers.Text = ListView1.Items.Count & " dossier" & IIf(ListView1.Items.Count > 1, "s", "") & " txt"
     End Sub
     Function texte_valide(ByVal texte As String)
         ' Each InStr gives 0 when its character is absent, so the sum is 0 only when none is
